@@ -3,6 +3,7 @@
 ''' <summary>One test a job of ../shared/jobs.md, through Form1's own handlers and the shipped data.</summary>
 Public Class JobTests
     Shared ReadOnly StartFolder As String = AppDomain.CurrentDomain.BaseDirectory
+    Shared ReadOnly TempP21 As String = Path.Combine(StartFolder, "temp.p21")
 
     Shared Function MakeP21(ParamArray layers As String()) As String
         Dim p21 = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".p21")
@@ -15,13 +16,14 @@ Public Class JobTests
         Return p21
     End Function
 
+    ''' <summary>Clicks ファイル; with no answers given, picks p21 in the file dialog.</summary>
     Shared Sub Open(f As Form, p21 As String, ParamArray answers As Action(Of Form)())
-        Answering(Sub() Find(Of Button)(f, "BT_kizFilOpen").PerformClick(), If(answers.Length = 0, {PickFile(p21)}, answers))
+        Answering(Sub() Click(f, "BT_kizFilOpen"), If(answers.Length = 0, {PickFile(p21)}, answers))
     End Sub
 
     ''' <summary>Picks standard, work type, category and drawing in the dialog レイヤー名称リスト.</summary>
     Shared Sub Choose(f As Form, ParamArray picks As String())
-        Answering(Sub() Find(Of Button)(f, "Bt_sansyou").PerformClick(),
+        Answering(Sub() Click(f, "Bt_sansyou"),
                   Sub(d)
                       Dim lists = {"LB_KorN", "LB_Bunrui", "LB_koumoku", "LB_File"}
                       For i = 0 To 3
@@ -29,6 +31,14 @@ Public Class JobTests
                       Next
                   End Sub)
     End Sub
+
+    ''' <summary>A main window with 道路詳細設計 平面図 (9 standard names) chosen and p21 opened.</summary>
+    Shared Function Ready(p21 As String) As P21CREATE.Form1
+        Dim f = Start()
+        Choose(f, "国土交通省", "道路", "道路詳細設計", "平面図")
+        Open(f, p21)
+        Return f
+    End Function
 
     Shared Function List(f As Form, name As String) As String()
         Return Items(Find(Of ListBox)(f, name))
@@ -38,7 +48,7 @@ Public Class JobTests
         Find(Of Button)(f, name).PerformClick()
     End Sub
 
-    ''' <summary>Job 1: the compiler's Main for the startup form, run in the current folder.</summary>
+    ''' <summary>Job 1, through the Main that the compiler makes for the startup form.</summary>
     <Fact> Sub Start_opens_the_main_window_in_the_current_folder()
         Directory.SetCurrentDirectory(StartFolder)
         Dim title As String = Nothing
@@ -81,9 +91,7 @@ Public Class JobTests
     End Sub
 
     <Fact> Sub Open_with_pairs_pending_drops_them_on_OK_and_keeps_all_on_Cancel()
-        Using f = Start()
-            Choose(f, "国土交通省", "道路", "道路詳細設計", "平面図")
-            Open(f, MakeP21("waku", "genkyo"))
+        Using f = Ready(MakeP21("waku", "genkyo"))
             Click(f, "BT_ALLtuika")
             Open(f, Nothing, Reply("現在の変換項目は失われます", "Cancel"))
             Assert.Equal(2, List(f, "LB_henkanA").Length)
@@ -117,9 +125,7 @@ Public Class JobTests
     End Sub
 
     <Fact> Sub Pair_one_prefixes_the_phase_letter_and_takes_name_and_note_out()
-        Using f = Start()
-            Choose(f, "国土交通省", "道路", "道路詳細設計", "平面図")
-            Open(f, MakeP21("waku", "genkyo"))
+        Using f = Ready(MakeP21("waku", "genkyo"))
             Dim lay = Find(Of ListBox)(f, "LB_Lay"), bikou = Find(Of ListBox)(f, "LB_bikou")
             lay.SelectedIndex = 3
             Assert.Equal(3, bikou.SelectedIndex)
@@ -137,9 +143,7 @@ Public Class JobTests
     End Sub
 
     <Fact> Sub Pair_all_pairs_the_layers_in_order_with_the_names_from_the_top()
-        Using f = Start()
-            Choose(f, "国土交通省", "道路", "道路詳細設計", "平面図")
-            Open(f, MakeP21("waku", "genkyo"))
+        Using f = Ready(MakeP21("waku", "genkyo"))
             Find(Of RadioButton)(f, "RB_M").Checked = True
             Click(f, "BT_ALLtuika")
             Assert.Equal({"waku  →  M-TTL", "genkyo  →  M-BGD"}, List(f, "LB_henkanA"))
@@ -150,9 +154,7 @@ Public Class JobTests
     End Sub
 
     <Fact> Sub Undo_one_puts_layer_name_and_note_back_and_asks_for_a_selection()
-        Using f = Start()
-            Choose(f, "国土交通省", "道路", "道路詳細設計", "平面図")
-            Open(f, MakeP21("waku", "genkyo"))
+        Using f = Ready(MakeP21("waku", "genkyo"))
             Click(f, "BT_ALLtuika")
             Dim pairs = Find(Of ListBox)(f, "LB_henkanA")
             pairs.SelectedIndex = 1
@@ -169,9 +171,7 @@ Public Class JobTests
     End Sub
 
     <Fact> Sub Undo_all_puts_every_pair_back()
-        Using f = Start()
-            Choose(f, "国土交通省", "道路", "道路詳細設計", "平面図")
-            Open(f, MakeP21("waku", "genkyo"))
+        Using f = Ready(MakeP21("waku", "genkyo"))
             Click(f, "BT_ALLtuika")
             Click(f, "BT_ALLsakujyo")
             Assert.Empty(List(f, "LB_henkanA"))
@@ -182,25 +182,23 @@ Public Class JobTests
     End Sub
 
     <Fact> Sub Convert_Yes_overwrites_the_opened_file_through_temp_p21()
-        Using f = Start()
-            Choose(f, "国土交通省", "道路", "道路詳細設計", "平面図")
-            Dim p21 = MakeP21("waku", "$$SXF_dummy_layer_for_subfigure", "genkyo")
-            Open(f, p21)
+        Dim p21 = MakeP21("waku", "$$SXF_dummy_layer_for_subfigure", "genkyo")
+        Using f = Ready(p21)
             Click(f, "BT_ALLtuika")
             Answering(Sub() Click(f, "BT_jikkou"), Reply("上書きしますか", "Yes"))
             Dim written = File.ReadAllText(p21)
             Assert.Contains("#10=PRESENTATION_LAYER_ASSIGNMENT('C-TTL','',(#100));", written)
             Assert.Contains("('$$SXF_dummy_layer_for_subfigure'", written)
             Assert.Contains("#12=PRESENTATION_LAYER_ASSIGNMENT('C-BGD'", written)
-            Assert.Equal(written, File.ReadAllText(Path.Combine(StartFolder, "temp.p21")))
+            Assert.Equal(written, File.ReadAllText(TempP21))
             Assert.Empty(List(f, "LB_henkanA"))
         End Using
     End Sub
 
     <Fact> Sub Convert_No_saves_under_the_given_name_and_Cancel_keeps_the_pairs()
+        Dim p21 = MakeP21("waku"), before = File.ReadAllText(p21)
         Using f = Start()
             Choose(f, "農林水産省", "ほ場整備", "区画整理設計", "計画平面図")
-            Dim p21 = MakeP21("waku"), before = File.ReadAllText(p21)
             Open(f, p21)
             Click(f, "BT_ALLtuika")
             Answering(Sub() Click(f, "BT_jikkou"), Reply("上書きしますか", "Cancel"))
@@ -213,16 +211,14 @@ Public Class JobTests
     End Sub
 
     <Fact> Sub Convert_stops_before_writing_when_a_new_name_equals_an_unpaired_layer()
-        Using f = Start()
-            Choose(f, "国土交通省", "道路", "道路詳細設計", "平面図")
-            Dim p21 = MakeP21("waku", "C-TTL"), before = File.ReadAllText(p21)
-            Open(f, p21)
+        Dim p21 = MakeP21("waku", "C-TTL"), before = File.ReadAllText(p21)
+        Using f = Ready(p21)
             Find(Of ListBox)(f, "LB_Lay").SelectedItem = "-TTL"
             Find(Of ListBox)(f, "LayerNameList").SelectedItem = "waku"
             Click(f, "BT_tuika")
-            File.Delete(Path.Combine(StartFolder, "temp.p21"))
+            File.Delete(TempP21)
             Answering(Sub() Click(f, "BT_jikkou"), Reply("変換後に同一名称レイヤが発生します", "OK"))
-            Assert.False(File.Exists(Path.Combine(StartFolder, "temp.p21")))
+            Assert.False(File.Exists(TempP21))
             Assert.Equal(before, File.ReadAllText(p21))
         End Using
     End Sub
@@ -234,10 +230,10 @@ Public Class JobTests
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", viewer)
         Using f = Start()
             f.Menu.MenuItems(1).MenuItems(0).PerformClick()
-            Dim waited = 0
-            While Not File.Exists(viewer & ".arg") AndAlso waited < 100
-                Threading.Thread.Sleep(100) : waited += 1
-            End While
+            For waited = 1 To 100
+                If File.Exists(viewer & ".arg") Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
             Dim shown = File.ReadAllText(viewer & ".arg").Trim()
             Assert.Equal(Path.Combine(StartFolder, "help.chm"), shown)
             Assert.True(File.Exists(shown))

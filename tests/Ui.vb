@@ -13,7 +13,7 @@ Module Ui
     End Function
 
     Function Find(Of T As Control)(parent As Control, name As String) As T
-        Return CType(parent.Controls.Find(name, True)(0), T)
+        Return Descendants(Of T)(parent).First(Function(c) c.Name = name)
     End Function
 
     Function Items(list As ListBox) As String()
@@ -60,15 +60,13 @@ Module Ui
         Assert.Equal(answers.Length, n)
     End Sub
 
+    Function Descendants(Of T As Control)(parent As Control) As IEnumerable(Of T)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) Descendants(Of T)(c).Concat(If(TypeOf c Is T, {CType(c, T)}, {})))
+    End Function
+
     ''' <summary>Clicks the dialog's button that shows text.</summary>
     Sub Press(dialog As Form, text As String)
-        Dim all As New List(Of Button)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is Button Then all.Add(CType(c, Button))
-                                             For Each child As Control In c.Controls : walk(child) : Next
-                                         End Sub
-        walk(dialog)
-        all.First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
+        Descendants(Of Button)(dialog).First(Function(b) b.Text.Replace("&", "") = text).PerformClick()
     End Sub
 
     ''' <summary>Answers a message box with a button, after checking that it says message.</summary>
@@ -84,13 +82,7 @@ Module Ui
     ''' <summary>Types a path into an open or save dialog and accepts it.</summary>
     Function PickFile(path As String) As Action(Of Form)
         Return Sub(dialog)
-                   Dim boxes As New List(Of ComboBox)
-                   Dim walk As Action(Of Control) = Sub(c)
-                                                        If TypeOf c Is ComboBox Then boxes.Add(CType(c, ComboBox))
-                                                        For Each child As Control In c.Controls : walk(child) : Next
-                                                    End Sub
-                   walk(dialog)
-                   boxes.First(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                   Descendants(Of ComboBox)(dialog).First(Function(b) b.DropDownStyle = ComboBoxStyle.DropDown).Text = path
                    CType(dialog.AcceptButton, Button).PerformClick()
                End Sub
     End Function
