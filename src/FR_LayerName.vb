@@ -52,6 +52,7 @@ Public Class FR_LayerName
 
 
         Catch
+            FileClose(fp)
             messe1()
         End Try
     End Sub
@@ -98,6 +99,7 @@ Public Class FR_LayerName
             FileClose(fp)
 
         Catch
+            FileClose(fp)
             messe1()
         End Try
 
@@ -155,6 +157,7 @@ Public Class FR_LayerName
             getEND = 1
             Me.Close()
         Catch
+            FileClose(fp)
             messe1()
         End Try
     End Sub

@@ -139,7 +139,7 @@ Public Class Form1
 
         ' The index is read once and used for both lists so LB_Lay and LB_bikou stay aligned.
         x = LB_Lay.SelectedIndex
-        LB_bikou.Items.Remove(LB_bikou.Items.Item(x))
+        LB_bikou.Items.RemoveAt(x)
         LB_Lay.Items.Remove(LB_Lay.Items.Item(x))
 
         Bt_sansyou.Enabled = False
@@ -235,6 +235,7 @@ Public Class Form1
                 BT_kizFilOpen.Enabled = True    '既存オープン制御
             End If
         Catch
+            FileClose()
             messe1()
         End Try
     End Sub
@@ -316,9 +317,11 @@ Public Class Form1
                     'レイヤー名取り出し
                     mabatu = Mid(bufi, qpos + 1, zz)
                     For j = 0 To k - 1
-                        ' Only a line whose extracted name equals the old name is rewritten.
+                        ' Only a line whose extracted name equals the old name is rewritten, and
+                        ' only the name itself, so the keyword and other fields stay as they are.
                         If tazi(j, 0) = mabatu Then
-                            bufi = bufi.Replace(tazi(j, 0), tazi(j, 1))
+                            bufi = bufi.Remove(qpos, zz).Insert(qpos, tazi(j, 1))
+                            Exit For
                         End If
                     Next
                 End If
@@ -365,6 +368,7 @@ Public Class Form1
             BT_jikkou.Enabled = False
 
         Catch
+            FileClose(moto, sak)
             messe1()
         End Try
 
@@ -481,6 +485,7 @@ Public Class Form1
 
                 FileClose(fileno)
             Next
+            LB_henkanA.Items.Clear()
             BT_ALLtuika.Enabled = True
             If LB_henkanA.Items.Count = 0 Then  '全アイテムを取り消したら
                 BT_sakujyo.Enabled = False      '全削除トリガー制御
@@ -492,11 +497,10 @@ Public Class Form1
             BT_sakujyo.Enabled = False
 
 
-            LB_henkanA.Items.Clear()
-
             Bt_sansyou.Enabled = True  '参照ボタンＯＫ
 
         Catch
+            FileClose()
             messe1()
         End Try
     End Sub
@@ -679,6 +683,7 @@ Public Class Form1
             End If
 
         Catch
+            FileClose(ichi)
             messe1()
         End Try
     End Sub

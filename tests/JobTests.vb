@@ -182,7 +182,7 @@ Public Class JobTests
     End Sub
 
     <Fact> Sub Convert_Yes_overwrites_the_opened_file_through_temp_p21()
-        Dim p21 = MakeP21("waku", "$$SXF_dummy_layer_for_subfigure", "genkyo")
+        Dim p21 = MakeP21("waku", "$$SXF_dummy_layer_for_subfigure", "genkyo", "0")
         Using f = Ready(p21)
             Click(f, "BT_ALLtuika")
             Answering(Sub() Click(f, "BT_jikkou"), Reply("上書きしますか", "Yes"))
@@ -190,6 +190,8 @@ Public Class JobTests
             Assert.Contains("#10=PRESENTATION_LAYER_ASSIGNMENT('C-TTL','',(#100));", written)
             Assert.Contains("('$$SXF_dummy_layer_for_subfigure'", written)
             Assert.Contains("#12=PRESENTATION_LAYER_ASSIGNMENT('C-BGD'", written)
+            ' Only the name is renamed, not the same text elsewhere in the line.
+            Assert.Contains("#13=PRESENTATION_LAYER_ASSIGNMENT('C-BMK','',(#103));", written)
             Assert.Equal(written, File.ReadAllText(TempP21))
             Assert.Empty(List(f, "LB_henkanA"))
         End Using
