@@ -46,8 +46,8 @@ Partial Class Form1
     Friend WithEvents BT_ALLtuika As System.Windows.Forms.Button
     Friend WithEvents BT_ALLsakujyo As System.Windows.Forms.Button
     Friend WithEvents MenuP21end As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuHelpUsage As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuHelpVersion As System.Windows.Forms.MenuItem
     Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
     Friend WithEvents Lab_Bun As System.Windows.Forms.Label
     Friend WithEvents Lab_kizonFileName As System.Windows.Forms.Label
@@ -61,8 +61,8 @@ Partial Class Form1
         Me.MenuP21Open = New System.Windows.Forms.MenuItem
         Me.MenuP21end = New System.Windows.Forms.MenuItem
         Me.MenuHelpMenu = New System.Windows.Forms.MenuItem
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
-        Me.MenuItem2 = New System.Windows.Forms.MenuItem
+        Me.MenuHelpUsage = New System.Windows.Forms.MenuItem
+        Me.MenuHelpVersion = New System.Windows.Forms.MenuItem
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.LayerNameList = New System.Windows.Forms.ListBox
         Me.Bt_sansyou = New System.Windows.Forms.Button
@@ -111,18 +111,18 @@ Partial Class Form1
         'MenuHelpMenu
         '
         Me.MenuHelpMenu.Index = 1
-        Me.MenuHelpMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem1, Me.MenuItem2})
+        Me.MenuHelpMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuHelpUsage, Me.MenuHelpVersion})
         Me.MenuHelpMenu.Text = "ヘルプ(&H)"
         '
-        'MenuItem1
+        'MenuHelpUsage
         '
-        Me.MenuItem1.Index = 0
-        Me.MenuItem1.Text = "使用方法"
+        Me.MenuHelpUsage.Index = 0
+        Me.MenuHelpUsage.Text = "使用方法"
         '
-        'MenuItem2
+        'MenuHelpVersion
         '
-        Me.MenuItem2.Index = 1
-        Me.MenuItem2.Text = "バージョン情報"
+        Me.MenuHelpVersion.Index = 1
+        Me.MenuHelpVersion.Text = "バージョン情報"
         '
         'OpenFileDialog1
         '

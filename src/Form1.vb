@@ -23,7 +23,7 @@ Public Class Form1
 
 #Region "StandardModule"
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuP21Open.Click
+    Private Sub MenuP21Open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuP21Open.Click
         'ファイル選択ダイアログボックスオープン
         kizonfileopen()
     End Sub
@@ -149,7 +149,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_S.CheckedChanged
+    Private Sub RB_S_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RB_S.CheckedChanged
 
     End Sub
 
@@ -516,14 +516,14 @@ Public Class Form1
     End Sub
     Dim FR_ver As New FR_ver
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+    Private Sub MenuHelpVersion_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpVersion.Click
         'バージョン情報　フォームを呼ぶ
         FR_ver.ShowDialog()
 
 
     End Sub
 
-    Private Sub MenuItem1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub MenuHelpUsage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuHelpUsage.Click
         Help.ShowHelp(Me, myPath & "\help.chm")
     End Sub
 
