@@ -40,11 +40,11 @@ Public Class Form1
                 no2 = InStr(recbuff, "'")                           'シングルクォート位置
                 no3 = InStr(recbuff, ",")                           'コンマ位置（シングルクォート位置よりもひとつあと）
                 ' The name runs from after the first quote up to the quote just before the first
-                ' comma. For "...('AB',..." with the quote at 5 and the comma at 9: x = 9-3-5+1 =
-                ' 2, so Mid(…, 6, 2) = "AB". A comma inside the name cuts it short, and a comma
-                ' before the quote gives a negative length, which throws.
-                Dim x As Integer = no3 - 3 - no2 + 1                '取り出す長さ
-                layername = Mid(recbuff, no2 + 1, x)                'レイヤー名称をlayername
+                ' comma. For "...('AB',..." with the quote at 5 and the comma at 9: namelength =
+                ' 9-3-5+1 = 2, so Mid(…, 6, 2) = "AB". A comma inside the name cuts it short, and a
+                ' comma before the quote gives a negative length, which throws.
+                Dim namelength As Integer = no3 - 3 - no2 + 1       '取り出す長さ
+                layername = Mid(recbuff, no2 + 1, namelength)       'レイヤー名称をlayername
                 ' The subfigure dummy layer is not offered for renaming. Because BT_jikkou has no
                 ' entry for it, it is written back unchanged.
                 If layername = "$$SXF_dummy_layer_for_subfigure" Then
@@ -275,17 +275,17 @@ Public Class Form1
                 Dim ichi As Integer '->の位置
                 nagasa = Len(mabatu)
                 ichi = InStr(mabatu, "→")
-                kName = mabatu.Remove(ichi - 3, nagasa - ichi + 3)   '印字名から基準を削除
+                iName = mabatu.Remove(ichi - 3, nagasa - ichi + 3)   '印字名から基準を削除
                 ' ichi + 2 keeps the phase letter, unlike the undo paths. For "L1  →  Sxyz" this
                 ' gives "Sxyz".
-                iName = mabatu.Remove(0, ichi + 2)   '基準名から印字名を削除
-                tazi(j, 0) = kName  '基準名
-                tazi(j, 1) = iName  '印字名
+                kName = mabatu.Remove(0, ichi + 2)   '基準名から印字名を削除
+                tazi(j, 0) = iName  'もとの名称
+                tazi(j, 1) = kName  '変換後名称
                 Dim n As Integer
                 ' A new name equal to a layer that is left unassigned would merge two layers, so
                 ' the whole run stops before any file is written.
                 For n = 0 To i - 1
-                    If iName = LayerNameList.Items(n) Then  '変換後同一レイヤー名称出現時　警告
+                    If kName = LayerNameList.Items(n) Then  '変換後同一レイヤー名称出現時　警告
                         MsgBox("変換後に同一名称レイヤが発生します。回避してください")
                         Exit Sub
                     End If
@@ -313,14 +313,14 @@ Public Class Form1
                     cpos = InStr(bufi, ",")
                     ' Must match the extraction in searchstring, or the names found here will not
                     ' equal the ones listed.
-                    Dim zz As Integer = cpos - 3 - qpos + 1
+                    Dim namelength As Integer = cpos - 3 - qpos + 1
                     'レイヤー名取り出し
-                    mabatu = Mid(bufi, qpos + 1, zz)
+                    mabatu = Mid(bufi, qpos + 1, namelength)
                     For j = 0 To k - 1
                         ' Only a line whose extracted name equals the old name is rewritten, and
                         ' only the name itself, so the keyword and other fields stay as they are.
                         If tazi(j, 0) = mabatu Then
-                            bufi = bufi.Remove(qpos, zz).Insert(qpos, tazi(j, 1))
+                            bufi = bufi.Remove(qpos, namelength).Insert(qpos, tazi(j, 1))
                             Exit For
                         End If
                     Next
@@ -430,7 +430,7 @@ Public Class Form1
         '全削除クリック
         '全てを変換後リストから
 
-        Dim ichi, kazu As Integer
+        Dim j, kazu As Integer
         Dim keyCode As String
         Dim iName As String 'もとの名称
         Dim kName As String '変換後名称（基準名）
@@ -448,20 +448,20 @@ Public Class Form1
 
             '全数ループ
             '変換後リストの最初の一つを左のリスト、次のリストに戻す
-            For ichi = 0 To kazu - 1
-                keyCode = LB_henkanA.Items.Item(ichi) '選択アイテム保存　名称取り出し
+            For j = 0 To kazu - 1
+                keyCode = LB_henkanA.Items.Item(j) '選択アイテム保存　名称取り出し
 
                 Dim nagasa As Integer
-                Dim k As Integer '->の位置
+                Dim ichi As Integer '->の位置
                 nagasa = Len(keyCode)
-                k = InStr(keyCode, "→")
-                ' Same offsets as BT_sakujyo. Here kName is the file's layer and iName is the
-                ' unprefixed standard name.
-                kName = keyCode.Remove(k - 3, nagasa - k + 3)   '印字名から基準を削除
-                iName = keyCode.Remove(0, k + 3)   '基準名から印字名を削除
+                ichi = InStr(keyCode, "→")
+                ' Same offsets as BT_sakujyo: iName is the file's layer and kName is the unprefixed
+                ' standard name.
+                iName = keyCode.Remove(ichi - 3, nagasa - ichi + 3)   '印字名から基準を削除
+                kName = keyCode.Remove(0, ichi + 3)   '基準名から印字名を削除
 
-                LayerNameList.Items.Add(kName)
-                LB_Lay.Items.Add(iName)
+                LayerNameList.Items.Add(iName)
+                LB_Lay.Items.Add(kName)
 
                 ' The table is reopened for each pair so each note can be found by its standard
                 ' name.
@@ -475,7 +475,7 @@ Public Class Form1
 
                     If keyCode = Lay_name Then
                         Input(fileno, keyCode)  '基準名
-                        If keyCode = iName Then
+                        If keyCode = kName Then
                             Input(fileno, keyCode) '説明
 
                             LB_bikou.Items.Add(keyCode)
@@ -622,7 +622,7 @@ Public Class Form1
         '小分類　中分類の内容を表示　対象選択後のメッセージ表示
         '変化点：それぞれの選択変化
 
-        Dim ichi As Integer
+        Dim fileno As Integer
         Dim moto As String
         Dim keyCode As String
         Dim i As Integer
@@ -636,30 +636,30 @@ Public Class Form1
             End Select
 
             'ファイルのオープン（読み込み）
-            ichi = FreeFile()
-            FileOpen(ichi, moto, OpenMode.Input)
+            fileno = FreeFile()
+            FileOpen(fileno, moto, OpenMode.Input)
 
             'リストのクリア
             LB_Lay.Items.Clear()
             LB_bikou.Items.Clear()
 
             '1行ずつ取り込み
-            While EOF(ichi) <> True
+            While EOF(fileno) <> True
                 i = i + 1
-                Input(ichi, keyCode) 'レイヤー名
+                Input(fileno, keyCode) 'レイヤー名
 
                 'キーと同じかチェック
                 If keyCode = Lay_name Then 'レイヤー読み込み
                     '09/16中分類から基準へ変更
-                    Input(ichi, keyCode)  '基準名
+                    Input(fileno, keyCode)  '基準名
                     LB_Lay.Items.Add(keyCode) '各分類に登録
-                    Input(ichi, keyCode) '説明
+                    Input(fileno, keyCode) '説明
                     LB_bikou.Items.Add(keyCode)
                 End If
 
             End While
             'ファイルクローズ
-            FileClose(ichi)
+            FileClose(fileno)
 
             Lab_Bun.Text = Bun_name
             Lab_sentaku.Text = Fil_name & "(" & FilNo & ")-" & _
@@ -683,7 +683,7 @@ Public Class Form1
             End If
 
         Catch
-            FileClose(ichi)
+            FileClose(fileno)
             messe1()
         End Try
     End Sub
