@@ -8,9 +8,7 @@ Public Class FR_LayerName
     ''分類選択時
     Private Sub LB_Bunrui_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_Bunrui.SelectedIndexChanged
         Dim word, fpath As String
-        Dim fp, pn, j, kn As Integer
-
-        fpath = myPath & "\bunrui.csv"
+        Dim fp, pn, kn As Integer
 
         Try
 
@@ -36,7 +34,6 @@ Public Class FR_LayerName
             ' Input reads one comma-separated field per call, so the field right after a match is
             ' taken as that match's value.
             Do Until EOF(fp)
-                j += 1
                 Input(fp, word)
                 ' InStr matches when the category text appears anywhere inside the field, not only
                 ' when it is the whole field.
@@ -60,7 +57,7 @@ Public Class FR_LayerName
     ''項目選択時
     Private Sub LB_koumoku_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_koumoku.SelectedIndexChanged
         Dim word2, fpath As String
-        Dim fp, kn, j As Integer
+        Dim fp, kn As Integer
 
 
         Try
@@ -85,7 +82,6 @@ Public Class FR_LayerName
             '1行ずつ読込み変数へ代入
             LB_File.Items.Clear()
             Do Until EOF(fp)
-                j = j + 1
                 Input(fp, word2)
                 ' Here the field must equal the category exactly, and the next field is shown as
                 ' the drawing name.
@@ -109,7 +105,7 @@ Public Class FR_LayerName
     ''図面名選択時
     Public Sub LB_File_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_File.SelectedIndexChanged
         Dim word, word2, fpath As String
-        Dim fp, kn, j As Integer
+        Dim fp, kn As Integer
         Lay_name = LB_File.SelectedItem
         Try
             ''csv読み込み
@@ -130,7 +126,6 @@ Public Class FR_LayerName
             FileOpen(fp, fpath, OpenMode.Input)
             '1行ずつ読込み変数へ代入
             Do Until EOF(fp)
-                j = j + 1
                 Input(fp, word)
                 ' The record is matched as category, then drawing name, followed by number and
                 ' layer symbol.
@@ -163,7 +158,7 @@ Public Class FR_LayerName
     End Sub
 
     Private Sub LB_KorN_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_KorN.SelectedIndexChanged
-        Dim fp, kn, j As Integer
+        Dim fp, kn As Integer
         Dim word, fpath As String
         Try
 
@@ -182,7 +177,6 @@ Public Class FR_LayerName
             '1行ずつ読込み変数へ代入
             LB_Bunrui.Items.Clear()
             Do Until EOF(fp)
-                j = j + 1
                 Input(fp, word)
                 LB_Bunrui.Items.Add(word)
 

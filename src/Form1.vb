@@ -101,8 +101,7 @@ Public Class Form1
         End If
         ' Keeps the note row on the same index as the selected standard name. The LB_bikou handler
         ' does the reverse.
-        Dim i As Integer = LB_Lay.SelectedIndex
-        LB_bikou.SelectedIndex = i
+        LB_bikou.SelectedIndex = LB_Lay.SelectedIndex
     End Sub
 
     Private Sub BT_tuika_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_tuika.Click
@@ -205,10 +204,7 @@ Public Class Form1
             Dim fileno As Integer = FreeFile()
             FileOpen(fileno, moto, OpenMode.Input)
 
-            Dim counter As Integer
             While EOF(fileno) <> True
-
-                counter = counter + 1
                 ' Each matching row is read as three fields: group, standard name, note. The note
                 ' is found again so LB_bikou gets a row next to the name just put back in LB_Lay.
                 Input(fileno, keyCode) 'レイヤー名
@@ -250,7 +246,6 @@ Public Class Form1
     '****************************************
     Private Sub BT_jikkou_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_jikkou.Click
         'オープンしたファイルを一ラインずつ名前置き換え後にコピー
-        Dim keyCode As String
         Dim i, j, k, ret, moto, sak As Integer
         Dim qpos, cpos As Integer
         Dim mabatu As String
@@ -352,7 +347,6 @@ Public Class Form1
                         Exit Sub
                     End If
 
-                    buff = myPath & "\temp.p21"
                     FileCopy(buff, st)
 
             End Select
@@ -468,9 +462,7 @@ Public Class Form1
                 Dim fileno As Integer = FreeFile()
                 FileOpen(fileno, moto, OpenMode.Input)
 
-                Dim counter As Integer
                 While EOF(fileno) <> True
-                    counter = counter + 1
                     Input(fileno, keyCode) 'レイヤー名
 
                     If keyCode = Lay_name Then
@@ -535,8 +527,7 @@ Public Class Form1
 
     Private Sub LB_bikou_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_bikou.SelectedIndexChanged
         '該当レイヤー名他と連動する
-        Dim i As Integer = LB_bikou.SelectedIndex
-        LB_Lay.SelectedIndex = i
+        LB_Lay.SelectedIndex = LB_bikou.SelectedIndex
     End Sub
 
 
@@ -625,7 +616,6 @@ Public Class Form1
         Dim fileno As Integer
         Dim moto As String
         Dim keyCode As String
-        Dim i As Integer
 
         Try
             Select Case daibunrui
@@ -645,7 +635,6 @@ Public Class Form1
 
             '1行ずつ取り込み
             While EOF(fileno) <> True
-                i = i + 1
                 Input(fileno, keyCode) 'レイヤー名
 
                 'キーと同じかチェック
