@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>One test a job of ../shared/jobs.md, through Form1's own handlers and the shipped data.</summary>
+''' <summary>One test a job of the program, through Form1's own handlers and the shipped data.</summary>
 Public Class JobTests
     Shared ReadOnly StartFolder As String = AppDomain.CurrentDomain.BaseDirectory
     Shared ReadOnly TempP21 As String = Path.Combine(StartFolder, "temp.p21")
@@ -48,7 +48,7 @@ Public Class JobTests
         Find(Of Button)(f, name).PerformClick()
     End Sub
 
-    ''' <summary>Job 1, through the Main that the compiler makes for the startup form.</summary>
+    ''' <summary>The start, through the Main that the compiler makes for the startup form.</summary>
     <Fact> Sub Start_opens_the_main_window_in_the_current_folder()
         Directory.SetCurrentDirectory(StartFolder)
         Dim title As String = Nothing
